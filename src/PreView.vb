@@ -219,6 +219,8 @@ Public Class MarginSettingWindow
         Dim result As DialogResult = Nothing
 
         dlgMargin.PageSetting = m_dlgPageSet.PageSettings               '余白設定値を設定（起動時）
+        dlgMargin.AllowPaper = m_AllowPaper
+        dlgMargin.AllowOrientation = m_AllowOrientation
         dlgMargin.ShowDialog()											'余白設定小画面の起動
         ' The settings come back even when the margin window is cancelled. Only OK writes them to
         ' the file.
@@ -256,7 +258,7 @@ Public Class MarginSettingWindow
 
         ' Defaults until Load finds a saved row: A4, landscape, paper and orientation choices
         ' disabled.
-        Me.m_PaperKind = PaperKind.A4
+        Me.m_PaperKind = Printing.PaperKind.A4
 
         m_dlgPageSet = New PageSetupDialog							'用紙と余白設定ダイアログオブジェクトの作成
         m_dlgPageSet.PageSettings = New PageSettings()              'PageSettings（ページ単位のプリンタ設定）オブジェクトの作成
@@ -324,7 +326,7 @@ Public Class MarginSettingWindow
             '保存値にない場合は初期値を設定
             m_dlgPageSet.PrinterSettings.DefaultPageSettings.PaperSize.RawKind = m_PaperKind
             ' Height and width are applied to the printer defaults only for a custom paper size.
-            If m_dlgPageSet.PrinterSettings.DefaultPageSettings.PaperSize.RawKind = PaperKind.Custom Then
+            If m_dlgPageSet.PrinterSettings.DefaultPageSettings.PaperSize.RawKind = Printing.PaperKind.Custom Then
                 m_dlgPageSet.PrinterSettings.DefaultPageSettings.PaperSize.Height = m_PaperHeight	'用紙サイズの設定（高さ）
                 m_dlgPageSet.PrinterSettings.DefaultPageSettings.PaperSize.Width = m_PaperWidth		'用紙サイズの設定（幅）
             End If
