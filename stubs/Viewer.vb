@@ -1,6 +1,6 @@
 ' Stand-in for the report engine's viewer control (the engine is not served here): a toolbar with
-' page back, page forward and print, a sidebar of empty panels, and the current page painted as a
-' white sheet with its text.
+' page back, page forward and print, a sidebar of empty panels (not shown), and the current page
+' painted as a white sheet with its text.
 Imports System.Drawing
 Imports System.Windows.Forms
 Imports GrapeCity.ActiveReports.Document
