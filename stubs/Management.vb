@@ -18,11 +18,11 @@ Namespace System.Management
                 For i As Integer = 0 To count - 1
                     Dim dest As CupsDest = Marshal.PtrToStructure(Of CupsDest)(dests + i * Marshal.SizeOf(Of CupsDest)())
                     If dest.instance <> IntPtr.Zero Then Continue For
+                    Dim [option] As Func(Of String, String) = Function(name) Marshal.PtrToStringAnsi(cupsGetOption(name, dest.num_options, dest.options))
                     Dim queue As New ManagementObject
                     queue.Properties("Name") = Marshal.PtrToStringAnsi(dest.name)
-                    queue.Properties("PortName") = Marshal.PtrToStringAnsi(cupsGetOption("device-uri", dest.num_options, dest.options))
-                    queue.Properties("WorkOffline") = Marshal.PtrToStringAnsi(cupsGetOption("printer-state", dest.num_options, dest.options)) = "5" OrElse
-                        Marshal.PtrToStringAnsi(cupsGetOption("printer-is-accepting-jobs", dest.num_options, dest.options)) = "false"
+                    queue.Properties("PortName") = [option]("device-uri")
+                    queue.Properties("WorkOffline") = [option]("printer-state") = "5" OrElse [option]("printer-is-accepting-jobs") = "false"
                     result.Add(queue)
                 Next
             Finally

@@ -6,7 +6,7 @@ Public Class DiaPrintTests
     <Fact>
     Public Sub ChoicesComeBackAndPagesAreChecked()
         Dim dlg As New Dia_Print With {.DefaultPrintName = "PDF", .MaxPage = 3, .ARDocument = New SectionDocument}
-        Dim message As String = ""
+        Dim messages As New List(Of String)
         Ui.Drive(Sub() dlg.ShowDialog(),
                  ("印刷", Sub(f)
                             Assert.Equal("PDF", Find(Of ComboBox)(f, "cmb_printer").SelectedItem)
@@ -14,10 +14,7 @@ Public Class DiaPrintTests
                             Find(Of TextBox)(f, "txt_FromPage").Text = ""
                             Type(Find(Of TextBox)(f, "txt_FromPage"), "5")
                         End Sub),
-                 ("印刷", Sub(box)
-                            message = MessageText(box)
-                            Click(box, "OK")
-                        End Sub),
+                 ("印刷", Answer(messages)),
                  ("印刷", Sub(f)
                             Assert.True(Find(Of RadioButton)(f, "rdo_All").Checked)
                             Find(Of TextBox)(f, "txt_FromPage").Text = ""
@@ -29,7 +26,7 @@ Public Class DiaPrintTests
                             Find(Of CheckBox)(f, "chk_Collate").Checked = True
                             Click(f, "OK")
                         End Sub))
-        Assert.StartsWith("この値は有効なページの範囲を超えています。", message)
+        Assert.StartsWith("この値は有効なページの範囲を超えています。", Assert.Single(messages))
         Assert.Equal(DialogResult.OK, dlg.DialogResult)
         Assert.Equal("PDF", dlg.PrinterName)
         Assert.Equal(2S, dlg.Copies)

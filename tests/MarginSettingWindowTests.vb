@@ -96,22 +96,18 @@ Public Class MarginSettingWindowTests
     <Fact>
     Public Sub OKChecksTheMargins()
         Dim messages As New List(Of String)
-        Dim shown As Action(Of Form) = Sub(box)
-                                           messages.Add(MessageText(box))
-                                           Click(box, "OK")
-                                       End Sub
         Dim w As MarginSettingWindow = Window("R1")
         Ui.Drive(AddressOf w.Show,
                  ("ページ設定", Sub(f)
                               Type(Find(Of TextBox)(f, "txtLeft"), "ctrl+a", "1", "period", "period", "2")
                               Click(f, "OK")
                           End Sub),
-                 ("余白", shown),
+                 ("余白", Answer(messages)),
                  ("ページ設定", Sub(f)
                               Find(Of TextBox)(f, "txtLeft").Text = "10"
                               Click(f, "OK")
                           End Sub),
-                 ("余白", shown),
+                 ("余白", Answer(messages)),
                  ("ページ設定", Sub(f) Click(f, "キャンセル")))
         Assert.Equal({"数値を入力してください。", "余白が重なるか、または用紙をはみ出します。" & vbNewLine & "余白サイズを入力し直してください。"}, messages)
         Assert.False(IO.File.Exists(File()))

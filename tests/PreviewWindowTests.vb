@@ -46,18 +46,14 @@ Public Class PreviewWindowTests
         Dim doc As SectionDocument = Report(1)
         Dim preview As New PreviewWindow
         Dim messages As New List(Of String)
-        Dim refused As Action(Of Form) = Sub(box)
-                                             messages.Add(MessageText(box))
-                                             Click(box, "OK")
-                                         End Sub
         Ui.Drive(Sub()
                      preview.Document = doc
                      preview.Document = "text"
                      preview.Document = New Xml.XmlDocument
                      preview.ShowPreView()
                  End Sub,
-                 ("エラー - CRMソフトウェア", refused),
-                 ("エラー - CRMソフトウェア", refused),
+                 ("エラー - CRMソフトウェア", Answer(messages)),
+                 ("エラー - CRMソフトウェア", Answer(messages)),
                  ("印刷プレビュー", Sub(f)
                                   Assert.Same(doc, Viewer(f).Document)
                                   Type(f, "F12")

@@ -73,9 +73,15 @@ Friend Module Ui
         Loop
     End Sub
 
-    ''' <summary>The text of the message box on top (Mono keeps it in a field of its form).</summary>
-    Friend Function MessageText(box As Form) As String
-        Return box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
+    ''' <summary>
+    ''' A step for a message box: adds its text to messages (Mono keeps it in a field of its form),
+    ''' then clicks OK.
+    ''' </summary>
+    Friend Function Answer(messages As List(Of String)) As Action(Of Form)
+        Return Sub(box)
+                   messages.Add(box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                   Click(box, "OK")
+               End Sub
     End Function
 
 End Module
