@@ -226,7 +226,8 @@ Public Class Dia_Print
         If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack Then
             e.Handled = True
         ElseIf e.KeyChar <> vbBack Then
-            If CheckInput(e.KeyChar) = True Then
+            Dim txtPage As TextBox = CType(sender, TextBox)
+            If CheckInput(txtPage.Text.Remove(txtPage.SelectionStart, txtPage.SelectionLength).Insert(txtPage.SelectionStart, e.KeyChar)) = True Then
                 rdo_Page.Checked = True
             Else
                 rdo_All.Checked = True
@@ -239,13 +240,13 @@ Public Class Dia_Print
     ''' <summary>
     ''' 入力チェック
     ''' </summary>
-    ''' <param name="chrMoji">入力文字</param>
-    Private Function CheckInput(ByVal chrMoji As Char) As Boolean
+    ''' <param name="strMoji">入力後の文字列</param>
+    Private Function CheckInput(ByVal strMoji As String) As Boolean
         Dim blnerr As Boolean = False
 
-        ' Only the single typed digit is range-checked, not the whole text. With MaxPage 3, typing
-        ' "5" warns and switches back to all pages, and "0" always fails the lower bound.
-        If Int32.Parse(chrMoji) > m_intMaxPage OrElse Int32.Parse(chrMoji) < 1 Then
+        ' The whole text as it stands after the typed digit is range-checked. With MaxPage 12,
+        ' typing "1" then "3" warns and switches back to all pages, while "1" then "0" passes.
+        If Val(strMoji) > m_intMaxPage OrElse Val(strMoji) < 1 Then
             MessageBox.Show("この値は有効なページの範囲を超えています。" & vbCrLf & _
                             "1から" & m_intMaxPage.ToString & "の数字を入力してください。", _
                             "印刷", _

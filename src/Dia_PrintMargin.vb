@@ -7,6 +7,7 @@ Public Class Dia_PrintMargin
     Dim m_AllowOrientation As Boolean = True
     Dim m_PrinterName As String = ""
     Dim m_Pageset As System.Drawing.Printing.PageSettings
+    Dim m_PaperSizes As System.Drawing.Printing.PrinterSettings.PaperSizeCollection  '一覧に表示した用紙サイズ
 
     '用紙を選択可能かどうか判断
     Public WriteOnly Property AllowPaper() As Boolean
@@ -40,7 +41,8 @@ Public Class Dia_PrintMargin
         Dim item As ListItem
         Dim i As Integer
         '用紙サイズ取得
-        For Each size In m_Pageset.PrinterSettings.PaperSizes
+        m_PaperSizes = m_Pageset.PrinterSettings.PaperSizes
+        For Each size In m_PaperSizes
             '列挙体から順次取り出し。
             item = New ListItem
             item.Text = size.PaperName
@@ -89,21 +91,24 @@ Public Class Dia_PrintMargin
             Exit Sub
         End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
-        ' Text is converted with rounding to even, so "2.5" is saved as 2 and "3.5" as 4.
-        m_Pageset.Margins.Left = CType(txtLeft.Text, Integer)
-        m_Pageset.Margins.Right = CType(txtRight.Text, Integer)
-        m_Pageset.Margins.Top = CType(txtTop.Text, Integer)
-        m_Pageset.Margins.Bottom = CType(txtBottm.Text, Integer)
+        ' The boxes show the margins divided by 10, so the text is multiplied by 10 again and then
+        ' rounded to even: "2.5" is saved as 25.
+        m_Pageset.Margins.Left = CType(CSng(txtLeft.Text) * 10, Integer)
+        m_Pageset.Margins.Right = CType(CSng(txtRight.Text) * 10, Integer)
+        m_Pageset.Margins.Top = CType(CSng(txtTop.Text) * 10, Integer)
+        m_Pageset.Margins.Bottom = CType(CSng(txtBottm.Text) * 10, Integer)
 
         Dim item As New ListItem
         item = CType(cmbPaperSize.Items(cmbPaperSize.SelectedIndex), ListItem)
         m_Pageset.PaperSize.RawKind = CType(item.Value, Integer)
-        m_Pageset.PaperSize.Height = m_Pageset.PaperSize.Height
-        m_Pageset.PaperSize.Width = m_Pageset.PaperSize.Width
+        m_Pageset.PaperSize.Height = m_PaperSizes(cmbPaperSize.SelectedIndex).Height
+        m_Pageset.PaperSize.Width = m_PaperSizes(cmbPaperSize.SelectedIndex).Width
         m_Pageset.Landscape = rbtnVertical.Checked
 
         m_Pageset.PrinterSettings.PrinterName = m_Pageset.PrinterSettings.PrinterName.ToString
-        m_Pageset.PaperSource.SourceName = cmbPaperSourceName.Text
+        For Each source As System.Drawing.Printing.PaperSource In m_Pageset.PrinterSettings.PaperSources
+            If source.SourceName = cmbPaperSourceName.Text Then m_Pageset.PaperSource = source
+        Next
 
         Me.Close()
     End Sub
@@ -161,7 +166,7 @@ Public Class Dia_PrintMargin
 
         Dim NewWidth As Single
         '用紙枠と重ならないよう
-        NewWidth = CSng(CType(txtRight.Text, Integer) + CType(txtLeft.Text, Integer)) + m_Pageset.PaperSize.Width
+        NewWidth = (CSng(txtRight.Text) + CSng(txtLeft.Text)) * 10
         If NewWidth > m_Pageset.PrintableArea.Width Then
             MessageBox.Show("余白が重なるか、または用紙をはみ出します。" & vbNewLine & "余白サイズを入力し直してください。", "余白", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Function
@@ -169,7 +174,7 @@ Public Class Dia_PrintMargin
 
         Dim NewHeight As Single
         '用紙枠と重ならないよう
-        NewHeight = CSng(CType(txtTop.Text, Integer) + CType(txtBottm.Text, Integer)) + m_Pageset.PaperSize.Height
+        NewHeight = (CSng(txtTop.Text) + CSng(txtBottm.Text)) * 10
         If NewHeight > m_Pageset.PrintableArea.Height Then
             MessageBox.Show("余白が重なるか、または用紙をはみ出します。" & vbNewLine & "余白サイズを入力し直してください。", "余白", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Function

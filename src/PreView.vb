@@ -406,12 +406,13 @@ Public Class MarginSettingWindow
 
         Try
             ' Read with the system default code page to match the writer below.
-            Dim sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
-            'XMLデータの読み取り
-            ds.ReadXml(sr)
-            ' The first table is used whatever its name.
-            dt = ds.Tables(0)
-            sr.Close()
+            Using sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
+                'XMLデータの読み取り
+                ds.ReadXml(sr)
+                ' The first table is used whatever its name.
+                dt = ds.Tables(0)
+                sr.Close()
+            End Using
         Catch ex As System.IO.FileNotFoundException
             '読込ファイルがない場合（毎回発生するため処理は抜ける）
             dt = ds.Tables.Add("余白設定")
@@ -431,6 +432,10 @@ Public Class MarginSettingWindow
             ' read.
             dt.PrimaryKey = New DataColumn() {dc1}
             dc1.Dispose()
+        Catch ex As Exception
+            '読込できない場合：エラーメッセージを出力して保存しない
+            MessageBox.Show("余白設定保存中にエラーが発生しました" & vbCrLf & "[" & ex.Message & "]", "設定保存エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Function
         End Try
 
         ' Upgrades older files. A 7-column file gets 3 columns here (10), then 2 below (12).
@@ -491,8 +496,8 @@ Public Class MarginSettingWindow
                             "設定保存エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         Finally
-            sw = Nothing
             If Not IsNothing(sw) Then sw.Dispose()
+            sw = Nothing
             If Not IsNothing(dt) Then dt.Dispose()
             If Not IsNothing(ds) Then ds.Dispose()
         End Try
@@ -517,11 +522,12 @@ Public Class MarginSettingWindow
 
         Try
             'LoadXMLファイル
-            Dim sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
-            'XMLデータの読み取り
-            ds.ReadXml(sr)
-            dt = ds.Tables(0)
-            sr.Close()
+            Using sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
+                'XMLデータの読み取り
+                ds.ReadXml(sr)
+                dt = ds.Tables(0)
+                sr.Close()
+            End Using
 
             '該当レポートIDの検索
             dr = dt.Rows.Find(m_ReportID)
@@ -531,13 +537,14 @@ Public Class MarginSettingWindow
                 ' and returns False, so Load skips the paper settings.
                 m_PaperKind = dr("PaperKind")
                 m_Landscape = dr("LandScape")
-                m_MarginLeft = dr("Left")
-                m_MarginRight = dr("Right")
-                m_MarginTop = dr("Top")
-                m_MarginBottom = dr("Bottom")
+                ' Margins are stored multiplied by 10.
+                m_MarginLeft = dr("Left") / 10
+                m_MarginRight = dr("Right") / 10
+                m_MarginTop = dr("Top") / 10
+                m_MarginBottom = dr("Bottom") / 10
 
                 ' Column count decides what is read: 8 to 10 columns read paper height and width,
-                ' more than 10 read printer and tray, fewer fall back to zero sizes and the
+                ' more than 10 read them and printer and tray, fewer fall back to zero sizes and the
                 ' default printer.
                 If dt.Columns.Count > 7 And dt.Columns.Count < 11 Then
                     '保存データ数が８～１０の場合
@@ -545,6 +552,8 @@ Public Class MarginSettingWindow
                     m_PaperWidth = dr("PaperWidth")
 
                 ElseIf dt.Columns.Count > 10 Then
+                    m_PaperHeight = dr("PaperHeight")
+                    m_PaperWidth = dr("PaperWidth")
                     'プリンタ設定を取得
                     m_PrinterName = dr("PrinterName")
                     m_PaperSourceName = dr("PaperSourceName")
@@ -594,11 +603,12 @@ Public Class MarginSettingWindow
 
         Try
             'LoadXMLファイル
-            Dim sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
-            'XMLデータの読み取り
-            ds.ReadXml(sr)
-            dt = ds.Tables(0)
-            sr.Close()
+            Using sr As New System.IO.StreamReader(m_AppPath & "PrintSetting.xml", System.Text.Encoding.Default)
+                'XMLデータの読み取り
+                ds.ReadXml(sr)
+                dt = ds.Tables(0)
+                sr.Close()
+            End Using
 
             'ダイアログ出力設定の検索
             dr = dt.Rows.Find("ダイアログ出力設定")

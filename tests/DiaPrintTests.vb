@@ -5,20 +5,20 @@ Public Class DiaPrintTests
 
     <Fact>
     Public Sub ChoicesComeBackAndPagesAreChecked()
-        Dim dlg As New Dia_Print With {.DefaultPrintName = "PDF", .MaxPage = 3, .ARDocument = New SectionDocument}
+        Dim dlg As New Dia_Print With {.DefaultPrintName = "PDF", .MaxPage = 12, .ARDocument = New SectionDocument}
         Dim messages As New List(Of String)
         Ui.Drive(Sub() dlg.ShowDialog(),
                  ("印刷", Sub(f)
                             Assert.Equal("PDF", Find(Of ComboBox)(f, "cmb_printer").SelectedItem)
                             Assert.True(Find(Of RadioButton)(f, "rdo_Page").Enabled)
                             Find(Of TextBox)(f, "txt_FromPage").Text = ""
-                            Type(Find(Of TextBox)(f, "txt_FromPage"), "5")
+                            Type(Find(Of TextBox)(f, "txt_FromPage"), "1", "3")
                         End Sub),
                  ("印刷", Answer(messages)),
                  ("印刷", Sub(f)
                             Assert.True(Find(Of RadioButton)(f, "rdo_All").Checked)
                             Find(Of TextBox)(f, "txt_FromPage").Text = ""
-                            Type(Find(Of TextBox)(f, "txt_FromPage"), "2")
+                            Type(Find(Of TextBox)(f, "txt_FromPage"), "1", "0")
                             Assert.True(Find(Of RadioButton)(f, "rdo_Page").Checked)
                             Assert.False(Find(Of CheckBox)(f, "chk_Collate").Enabled)
                             Find(Of NumericUpDown)(f, "nud_部数").UpButton()
@@ -31,8 +31,8 @@ Public Class DiaPrintTests
         Assert.Equal("PDF", dlg.PrinterName)
         Assert.Equal(2S, dlg.Copies)
         Assert.Equal(Drawing.Printing.PrintRange.SomePages, dlg.PrintRange)
-        Assert.Equal(2, dlg.FromPage)
-        Assert.Equal(3, dlg.ToPage)
+        Assert.Equal(10, dlg.FromPage)
+        Assert.Equal(12, dlg.ToPage)
         Assert.True(dlg.Collate)
     End Sub
 

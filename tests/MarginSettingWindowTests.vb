@@ -47,17 +47,22 @@ Public Class MarginSettingWindowTests
                                 End Sub)
         Dim ds As New DataSet
         ds.ReadXml(File())
-        ds.Tables(0).Rows(0)("Left") = 250
-        ds.Tables(0).Rows(0)("Bottom") = 40
+        ds.Tables(0).Rows(0)("Left") = 2500
+        ds.Tables(0).Rows(0)("Bottom") = 400
         ds.Tables(0).Rows(0)("PrinterName") = "PDF2"
         ds.WriteXml(File(), XmlWriteMode.WriteSchema)
 
         Dim w As MarginSettingWindow = Window("R1")
         w.Load()
         Assert.Equal(PaperKind.Legal, CType(w.PageSetting.PaperSize.RawKind, PaperKind))
+        Assert.Equal({850, 1400}, {w.PageSetting.PaperSize.Width, w.PageSetting.PaperSize.Height})
         Assert.False(w.PageSetting.Landscape)
         Assert.Equal(New Margins(250, 0, 0, 40), w.PageSetting.Margins)
         Assert.Equal("PDF2", w.PageSetting.PrinterSettings.PrinterName)
+
+        ' The loaded paper has its size, and OK takes it again.
+        ShowAndOK(w)
+        Assert.Equal(1400, Rows()("R1")("PaperHeight"))
     End Sub
 
     <Fact>
