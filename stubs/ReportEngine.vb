@@ -50,14 +50,14 @@ Namespace GrapeCity.ActiveReports.Extensibility.Printing
         ''' <summary>
         ''' The page settings to print and show: a paper size set by kind alone has no dimensions,
         ''' and then a copy with the printer's paper of that kind stands in for it, or the printer's
-        ''' default paper when it lists none of that kind.
+        ''' default paper when it lists none of that kind (custom papers have no one size).
         ''' </summary>
         Friend Function SizedPageSettings() As PageSettings
             If DefaultPageSettings.PaperSize.Width > 0 AndAlso DefaultPageSettings.PaperSize.Height > 0 Then Return DefaultPageSettings
             Dim sized As PageSettings = DefaultPageSettings.Clone()
             sized.PaperSize = PrinterSettings.DefaultPageSettings.PaperSize
             For Each paper As PaperSize In PrinterSettings.PaperSizes
-                If paper.RawKind = DefaultPageSettings.PaperSize.RawKind Then
+                If paper.RawKind = DefaultPageSettings.PaperSize.RawKind AndAlso paper.Kind <> PaperKind.Custom Then
                     sized.PaperSize = paper
                     Exit For
                 End If
