@@ -108,7 +108,6 @@ Friend Class Dia_印刷プレビュー
 
         '印刷設定画面を開いて、そこで設定したプロパティを使用するか
         obj = New MarginSettingWindow
-        obj = New MarginSettingWindow
         ' Only the IsDialogDotNet flag is kept; the window instance is dropped right away.
         m_isOriginalPrintDialog = Not obj.IsDialogDotNet
         obj = Nothing
@@ -128,7 +127,6 @@ Friend Class Dia_印刷プレビュー
         ' with default settings and no dialog.
         m_isOriginalPrintDialog = False
         If m_isOriginalPrintDialog = True Then
-            Dim intPrnPage As Integer = 1
             'オリジナルのダイアログの方が機能が豊富なため、そっちを使用
             Dim dg As Dia_Print = New Dia_Print()
             Try
