@@ -38,7 +38,7 @@ Public Class Dia_Print
     Public ReadOnly Property Copies() As Short
         Get
             ' The up-down control is limited to 1 to 9999, which fits in a Short.
-            Return Int32.Parse(nud_部数.Value)
+            Return CShort(nud_部数.Value)
         End Get
     End Property
 
@@ -192,7 +192,7 @@ Public Class Dia_Print
     ''' <summary>
     ''' 部数が選択されたら
     ''' </summary>
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) _
+    Private Sub nud_部数_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) _
         Handles nud_部数.ValueChanged
         ' Collating only matters for more than one copy. Disabling leaves the check state, and
         ' Collate still reports it.
@@ -202,7 +202,7 @@ Public Class Dia_Print
     ''' <summary>
     ''' 部単位での印刷のチェックボックス
     ''' </summary>
-    Private Sub chk_部単位_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_Collate.CheckedChanged
+    Private Sub chk_Collate_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_Collate.CheckedChanged
         ' picA and picB sit at the same spot, so only the one matching the check state is shown.
         picA.Visible = Not (chk_Collate.Checked)
         picB.Visible = chk_Collate.Checked
@@ -211,8 +211,7 @@ Public Class Dia_Print
     ''' プリンタ名が選択されたら更新
     ''' </summary>
     Private Sub cmb_printer_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_printer.SelectedIndexChanged
-        Dim PrinterInfo As New TYP_PRINT
-        PrinterInfo = Get_PrinterInfo(cmb_printer.Text)
+        Dim PrinterInfo As TYP_PRINT = Get_PrinterInfo(cmb_printer.Text)
         lbl_種類.Text = PrinterInfo.str種類
         lbl_場所.Text = PrinterInfo.str場所
         lbl_状態.Text = PrinterInfo.str状態
@@ -220,7 +219,7 @@ Public Class Dia_Print
     ''' <summary>
     ''' 範囲指定入力の際、ページをこえていたら警告
     ''' </summary>
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txt_ToPage.KeyPress, txt_FromPage.KeyPress
+    Private Sub txt_Page_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txt_ToPage.KeyPress, txt_FromPage.KeyPress
         ' Every key except digits and backspace is swallowed. Backspace passes without a range
         ' check or radio change.
         If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack Then
@@ -242,7 +241,7 @@ Public Class Dia_Print
     ''' </summary>
     ''' <param name="strMoji">入力後の文字列</param>
     Private Function CheckInput(ByVal strMoji As String) As Boolean
-        Dim blnerr As Boolean = False
+        Dim blnOK As Boolean = False
 
         ' The whole text as it stands after the typed digit is range-checked. With MaxPage 12,
         ' typing "1" then "3" warns and switches back to all pages, while "1" then "0" passes.
@@ -253,9 +252,9 @@ Public Class Dia_Print
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Exclamation)
         Else
-            blnerr = True
+            blnOK = True
         End If
-        Return blnerr
+        Return blnOK
     End Function
 #End Region
 
