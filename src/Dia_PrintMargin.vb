@@ -98,8 +98,7 @@ Public Class Dia_PrintMargin
         m_Pageset.Margins.Top = CType(CSng(txtTop.Text) * 10, Integer)
         m_Pageset.Margins.Bottom = CType(CSng(txtBottm.Text) * 10, Integer)
 
-        Dim item As New ListItem
-        item = CType(cmbPaperSize.Items(cmbPaperSize.SelectedIndex), ListItem)
+        Dim item As ListItem = CType(cmbPaperSize.Items(cmbPaperSize.SelectedIndex), ListItem)
         m_Pageset.PaperSize.RawKind = CType(item.Value, Integer)
         m_Pageset.PaperSize.Height = m_PaperSizes(cmbPaperSize.SelectedIndex).Height
         m_Pageset.PaperSize.Width = m_PaperSizes(cmbPaperSize.SelectedIndex).Width
@@ -123,7 +122,7 @@ Public Class Dia_PrintMargin
 
     '一覧から選択したプリンタの設定を変更する場合 
     Private Sub btnPrinter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrinter.Click
-        Dim dlg As New AS_ActiveReports2014.Dia_Print
+        Dim dlg As New Dia_Print
         ' The first press starts from the page's own printer; later presses start from the last
         ' choice.
         If m_PrinterName.Equals(String.Empty) Then
@@ -139,7 +138,7 @@ Public Class Dia_PrintMargin
     End Sub
 
     '余白入力チェック（半角数字のみ）
-    Private Sub txtBottm_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLeft.KeyPress, txtTop.KeyPress, txtRight.KeyPress, txtBottm.KeyPress
+    Private Sub txtMargin_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLeft.KeyPress, txtTop.KeyPress, txtRight.KeyPress, txtBottm.KeyPress
         ' Only digits, backspace and "." get through; pasted text is not filtered here.
         If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And _
              e.KeyChar <> vbBack And _
