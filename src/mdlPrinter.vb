@@ -72,7 +72,7 @@ Module mdlPrinter
     Private Declare Auto Function DocumentProperties Lib "winspool.drv" _
     (ByVal hwnd As IntPtr, _
      ByVal hPrinter As IntPtr, _
-     <MarshalAs(UnmanagedType.LPTStr)> ByVal pDeviceNameg As String, _
+     <MarshalAs(UnmanagedType.LPTStr)> ByVal pDeviceName As String, _
      ByVal pDevModeOutput As IntPtr, _
      ByVal pDevModeInput As IntPtr, _
      ByVal fMode As Integer) As Integer
