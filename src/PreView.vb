@@ -216,7 +216,6 @@ Public Class MarginSettingWindow
     '''--------------------------------------------------------------------------------------------------
     Public Sub Show()
         Dim dlgMargin As New Dia_PrintMargin
-        Dim result As DialogResult = Nothing
 
         dlgMargin.PageSetting = m_dlgPageSet.PageSettings               '余白設定値を設定（起動時）
         dlgMargin.AllowPaper = m_AllowPaper
@@ -227,8 +226,7 @@ Public Class MarginSettingWindow
         m_dlgPageSet.PageSettings = dlgMargin.PageSetting
         dlgMargin.Dispose()
 
-        result = dlgMargin.DialogResult
-        Select Case result
+        Select Case dlgMargin.DialogResult
             Case DialogResult.OK
                 '設定保存ボタン押下
                 m_PaperKind = m_dlgPageSet.PageSettings.PaperSize.RawKind
